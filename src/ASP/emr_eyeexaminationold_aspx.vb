@@ -13,6 +13,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class emr_eyeexaminationold_aspx
         Inherits Global.EMR_EyeExaminationOld
+        Implements Global.System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across all instances in the application domain. After the first construction
