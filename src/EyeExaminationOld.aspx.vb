@@ -360,7 +360,7 @@ Partial Class EMR_EyeExaminationOld
                     objIPCons.PatientNo = Request("pt_no")
                     objIPCons.UserCode = Session("UserCode")
                     objIPCons.CVSlno = Request("CvSlno")
-                    objIPCons.TRSlno = Session("TrSlno")
+                    objIPCons.TRSlno = Request("TrSlno")
 
                 End If
 
