@@ -29,8 +29,8 @@ if [ "${1:-}" = stop ]; then
   exit 0
 fi
 
-dotnet build "$root/src/App.vbproj" -nologo -v q
-dotnet build "$root/stubs/Stubs.vbproj" -nologo -v q
+dotnet build "$root/src/App.vbproj" -nologo -v q -clp:NoSummary
+dotnet build "$root/stubs/Stubs.vbproj" -nologo -v q -clp:NoSummary
 mkdir -p "$(dirname "$EYEEXAM_DB")" "$(dirname "$EYEEXAM_LOG")" "$run"
 [ -f "$EYEEXAM_DB" ] || sqlite3 "$EYEEXAM_DB" < "$root/db/schema.sql"
 
