@@ -2911,6 +2911,19 @@ Namespace ASP
             Me.AddWrappedFileDependencies(__fileDependencies)
         End Sub
 
+        ''' <summary>
+        ''' These five are built disabled. Mono's HtmlControl.Disabled = False removes the attribute,
+        ''' of which view state keeps no record, so the next postback built the control disabled
+        ''' again; ASP.NET sets it to Nothing, which view state keeps. One that the page has enabled
+        ''' gets that Nothing here.
+        ''' </summary>
+        Protected Overrides Sub OnPreRenderComplete(e As EventArgs)
+            For Each ctrl As HtmlControl In New HtmlControl() {txtRemarksRight, txtRemarksLeft, txtMaculaRight, txtMaculaLeft, btnPrint}
+                If Not ctrl.Disabled Then ctrl.Attributes("disabled") = Nothing
+            Next
+            MyBase.OnPreRenderComplete(e)
+        End Sub
+
         <DebuggerNonUserCode()>
         Public Overrides Function GetTypeHashCode() As Integer
             ' This constant ties posted view state to this page type. A different value makes view

@@ -54,6 +54,16 @@ Public Class ExaminationTests
         Assert.False(page.IsDisabled("btnPrint"))
         Assert.Equal("U1", site.Execute("SELECT USER_CODE FROM EYE_EXAMINATION WHERE PT_NO = 'PT-EXAM-1'"))
 
+        ' A list's postback and a save that fails (a sphere that is no number) leave enabled what
+        ' the page enabled: the ticked macula's text box and Print.
+        page.AsyncPostBack("ddlTypeLeft")
+        Assert.False(page.IsDisabled("txtMaculaLeft"))
+        page.Fields("txtDistantVisionSpherRight") = "abc"
+        page.PostBack("btSave")
+        Assert.Contains("ShowError(", page.Html)
+        Assert.False(page.IsDisabled("btnPrint"))
+        page.Fields("txtDistantVisionSpherRight") = "1.25"
+
         ' Changed: the pressure, and the macula box cleared, which disables its text box.
         page.Fields("txtIntraOccupressureRight") = "21"
         page.Fields.Remove("chkMaculaRight")

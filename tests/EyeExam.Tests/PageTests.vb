@@ -56,7 +56,13 @@ Public Class PageTests
         page.AsyncPostBack("ddlAnetChamber" & eye)
         Assert.False(page.IsDisabled("txtRemarks" & eye))
 
+        ' Another list's postback keeps the remarks enabled, with what was typed.
         page.Fields("txtRemarks" & eye) = "shallow"
+        page.Fields("ddlType" & eye) = "PDR"
+        page.AsyncPostBack("ddlType" & eye)
+        Assert.False(page.IsDisabled("txtRemarks" & eye))
+        Assert.Equal("shallow", page.Fields("txtRemarks" & eye))
+
         page.Fields("ddlAnetChamber" & eye) = "Y"
         page.AsyncPostBack("ddlAnetChamber" & eye)
         Assert.True(page.IsDisabled("txtRemarks" & eye))
