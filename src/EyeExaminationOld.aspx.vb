@@ -150,9 +150,8 @@ Partial Class EMR_EyeExaminationOld
                     txtMaculaRight.Value = dt.Rows(0)("MACULA_DIAG_RIGHT")
                     txtMaculaRight.Disabled = False
                 Else
-                    chkMaculaRight.Checked = False
                     txtMaculaRight.Value = ""
-                    txtMaculaRight.Disabled = True
+                    txtMaculaRight.Disabled = Not chkMaculaRight.Checked
                 End If
 
                 If Not IsDBNull(dt.Rows(0)("RET_DETACHEMENT_RIGHT")) AndAlso dt.Rows(0)("RET_DETACHEMENT_RIGHT") = "Y" Then
@@ -272,9 +271,8 @@ Partial Class EMR_EyeExaminationOld
                     txtMaculaLeft.Value = dt.Rows(0)("MACULA_DIAG_LEFT")
                     txtMaculaLeft.Disabled = False
                 Else
-                    chkMaculaLeft.Checked = False
                     txtMaculaLeft.Value = ""
-                    txtMaculaLeft.Disabled = True
+                    txtMaculaLeft.Disabled = Not chkMaculaLeft.Checked
                 End If
                 If Not IsDBNull(dt.Rows(0)("VIT_HEMMORAGE_LEFT")) AndAlso dt.Rows(0)("VIT_HEMMORAGE_LEFT") = "Y" Then
                     chkHomorrhageLeft.Checked = True
@@ -515,7 +513,8 @@ Partial Class EMR_EyeExaminationOld
                 End If
             End If
 
-            Return True
+            RunScript("ShowError('Error','Failed to Save Eye Examination.');")
+            Return False
         Catch ex As Exception
             objGen.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error','Failed to Save Eye Examination.');")
@@ -657,7 +656,7 @@ Partial Class EMR_EyeExaminationOld
                 divPrevData.InnerHtml = "Data Not Found"
             End If
         Catch ex As Exception
-
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & Web.HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
 
