@@ -7,7 +7,6 @@ Partial Class EMR_EyeExaminationOld
     Inherits System.Web.UI.Page
     Dim _genFun As New GenFunction
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim objOP As New SpectacleBLL
 
         If Not IsPostBack = True Then
 
@@ -465,8 +464,8 @@ Partial Class EMR_EyeExaminationOld
                 .MACULA_DIAG_LEFT = txtMaculaLeft.Value
                 .VIT_HEMMORAGE_LEFT = IIf(chkHomorrhageLeft.Checked, "Y", "N")
                 .RET_DETACHEMENT_LEFT = IIf(chkRetinalDetLeft.Checked, "Y", "N")
-                .CUP_LEFT = Val(txtcupRatioLeft.Value.ToString)
-                .DISC_LEFT = Val(txtDiscratioLeft.Value.ToString)
+                .CUP_LEFT = Val(txtcupRatioLeft.Value)
+                .DISC_LEFT = Val(txtDiscratioLeft.Value)
                 .RETINA_DIAG_LEFT = txtRetinaDiagnosisLeft.Value
                 If hidMode.Value = "" Then
 
